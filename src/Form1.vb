@@ -21,7 +21,7 @@ Public Class Form1
     End Sub
 
     Private Sub Form1_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
-        Application.Exit()
+        If e.CloseReason <> CloseReason.ApplicationExitCall Then Application.Exit()
     End Sub
     Public Sub iPhoneConnected_Details() Handles Me.iPhoneConnected
     End Sub
@@ -31,6 +31,7 @@ Public Class Form1
 
 #Region "iPhone"
     Private WithEvents iPhoneInterface As iPhone
+    Private BasebandVersion As String
 
     ''' <summary>
     ''' The Connect event is handled here, and every label update goes through Invoke so it runs
@@ -273,6 +274,25 @@ Public Class Form1
         Me.Timer1.Start()
     End Sub
 
+    Private Function ServiceRunning(ByVal name As String) As Boolean
+        Try
+            Return New ServiceController(name).Status = ServiceControllerStatus.Running
+        Catch ex As InvalidOperationException
+            Return False
+        End Try
+    End Function
+
+    Private Function StartService(ByVal name As String) As Boolean
+        Try
+            Dim service As New ServiceController(name)
+            service.Start()
+            service.WaitForStatus(ServiceControllerStatus.Running, TimeSpan.FromSeconds(30))
+            Return True
+        Catch ex As Exception
+            Return False
+        End Try
+    End Function
+
     Private Sub ExitToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs)
         Application.Exit()
     End Sub
@@ -315,11 +335,11 @@ Public Class Form1
     End Sub
 
     Private Sub blacksn0w_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles blacksn0w.MouseEnter
-        blacksn0w.ForeColor = Color.Blue
+        blacksn0w.ForeColor = Color.White
     End Sub
 
     Private Sub blacksn0w_MouseLeave(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles blacksn0w.MouseLeave
-        blacksn0w.ForeColor = Color.White
+        blacksn0w.ForeColor = Color.Blue
     End Sub
 
     Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTetheredBad.Click
