@@ -342,7 +342,7 @@ Public Class Form1
         blacksn0w.ForeColor = Color.Blue
     End Sub
 
-    Private Sub Button1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTetheredBad.Click
+    Private Sub btnTetheredBad_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnTetheredBad.Click
         MsgBox("Being Tethered means that everytime you reboot your jailbroken device, you must relaunch the jailbreak. Take blackra1n for example. Everytime you reboot, you must relaunch and make it ra1n. Unfortunatly though, you cannot use blackra1n/redsn0w unless you are on 3.1/3.1.2. If you are at a higher firmware. You must have SHSH blobs in order to downgrade!")
     End Sub
 
