@@ -45,7 +45,7 @@ Partial Class Form1
         Me.tethered = New System.Windows.Forms.Label()
         Me.blacksn0w = New System.Windows.Forms.Label()
         Me.btnTetheredBad = New System.Windows.Forms.Button()
-        Me.firmware = New System.Windows.Forms.Label()
+        Me.bootloader = New System.Windows.Forms.Label()
         Me.Label14 = New System.Windows.Forms.Label()
         Me.bootneuter = New System.Windows.Forms.Label()
         Me.StatusStrip1.SuspendLayout()
@@ -275,16 +275,16 @@ Partial Class Form1
         Me.btnTetheredBad.UseVisualStyleBackColor = True
         Me.btnTetheredBad.Visible = False
         '
-        'firmware
+        'bootloader
         '
-        Me.firmware.AutoSize = True
-        Me.firmware.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
-        Me.firmware.ForeColor = System.Drawing.Color.Cyan
-        Me.firmware.Location = New System.Drawing.Point(112, 90)
-        Me.firmware.MinimumSize = New System.Drawing.Size(100, 0)
-        Me.firmware.Name = "firmware"
-        Me.firmware.Size = New System.Drawing.Size(100, 16)
-        Me.firmware.TabIndex = 32
+        Me.bootloader.AutoSize = True
+        Me.bootloader.Font = New System.Drawing.Font("Microsoft Sans Serif", 9.75!, System.Drawing.FontStyle.Bold, System.Drawing.GraphicsUnit.Point, CType(0, Byte))
+        Me.bootloader.ForeColor = System.Drawing.Color.Cyan
+        Me.bootloader.Location = New System.Drawing.Point(112, 90)
+        Me.bootloader.MinimumSize = New System.Drawing.Size(100, 0)
+        Me.bootloader.Name = "bootloader"
+        Me.bootloader.Size = New System.Drawing.Size(100, 16)
+        Me.bootloader.TabIndex = 32
         '
         'Label14
         '
@@ -317,7 +317,7 @@ Partial Class Form1
         Me.ClientSize = New System.Drawing.Size(286, 245)
         Me.Controls.Add(Me.bootneuter)
         Me.Controls.Add(Me.Label14)
-        Me.Controls.Add(Me.firmware)
+        Me.Controls.Add(Me.bootloader)
         Me.Controls.Add(Me.btnTetheredBad)
         Me.Controls.Add(Me.blacksn0w)
         Me.Controls.Add(Me.tethered)
@@ -371,7 +371,7 @@ Partial Class Form1
     Friend WithEvents tethered As System.Windows.Forms.Label
     Friend WithEvents blacksn0w As System.Windows.Forms.Label
     Friend WithEvents btnTetheredBad As System.Windows.Forms.Button
-    Friend WithEvents firmware As System.Windows.Forms.Label
+    Friend WithEvents bootloader As System.Windows.Forms.Label
     Friend WithEvents Label14 As System.Windows.Forms.Label
     Friend WithEvents bootneuter As System.Windows.Forms.Label
 

@@ -48,7 +48,7 @@ Public Class Form1
             'Update Serial Number
             Label4.Invoke(New MethodInvoker(AddressOf SerialNumber))
 
-            firmware.Invoke(New MethodInvoker(AddressOf FirmwareVersion))
+            bootloader.Invoke(New MethodInvoker(AddressOf BootloaderVersion))
 
             ' This is an exact match on "iPod". iPhoneType is changed to "iPod Touch" only so
             ' the status text at the end reads better.
@@ -198,7 +198,7 @@ Public Class Form1
         Label6.Text = ""
         Label8.Text = ""
         unlockable.Text = ""
-        firmware.Text = ""
+        bootloader.Text = ""
         tethered.Text = ""
         ultrasn0w.Visible = False
         blacksn0w.Visible = False
@@ -210,20 +210,20 @@ Public Class Form1
 
     End Sub
 
-    Public Sub FirmwareVersion()
+    Public Sub BootloaderVersion()
 
         ' The early exit for iPods also skips the 5.8 bootloader message.
         If iPhoneInterface.DeviceType = "iPod" Then
-            firmware.Text = "N/A"
+            bootloader.Text = "N/A"
             Exit Sub
         End If
 
-        'Update Firmware
-        Dim virmware As String = iPhoneInterface.DeviceBasebandBootloaderVersion
+        'Update Bootloader
+        Dim fullVersion As String = iPhoneInterface.DeviceBasebandBootloaderVersion
         ' A version string shorter than five characters throws here. The 5.8 check below
         ' compares against the trimmed text exactly.
-        Dim final As String = virmware.Substring(0, virmware.Length - 5) 'Cuts # Off; Ex: 5.8 intead of 5.8 (1234)
-        firmware.Text = final
+        Dim final As String = fullVersion.Substring(0, fullVersion.Length - 5) 'Cuts # Off; Ex: 5.8 intead of 5.8 (1234)
+        bootloader.Text = final
 
         'Fuzzyband msg if 5.8 boot is present
         If final = "5.8" Then

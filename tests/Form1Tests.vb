@@ -91,7 +91,7 @@ Public Class Form1Tests
         Using Start()
             Assert.Equal("Waiting for iDevice...", Status())
             Plug(IPhone("88812ABCDEF", "MB046", "05.13.04", "6.2_M3S2"))
-            Assert.Equal({"88812ABCDEF", "05.13.04", "6.2", "MB046"}, {"Label6", "Label3", "firmware", "Label8"}.Select(Function(n) Shown(n).Text))
+            Assert.Equal({"88812ABCDEF", "05.13.04", "6.2", "MB046"}, {"Label6", "Label3", "bootloader", "Label8"}.Select(Function(n) Shown(n).Text))
             Assert.Equal("iPhone (Firmware: 3.1.2) Connected", Status())
             Assert.Empty(messages)
         End Using
@@ -129,7 +129,7 @@ Public Class Form1Tests
     Public Sub IPodTouchHasNoBasebandAndIsTetheredWhenMC(ByVal model As String, ByVal tethered As String)
         Using Start()
             Plug("DeviceType=iPod", "DeviceVersion=3.1.3", "DeviceSerial=9C012ABCDEF", "DeviceModelNumber=" & model)
-            Assert.Equal({"N/A", "N/A", "N/A"}, {"Label3", "firmware", "unlockable"}.Select(Function(n) Shown(n).Text))
+            Assert.Equal({"N/A", "N/A", "N/A"}, {"Label3", "bootloader", "unlockable"}.Select(Function(n) Shown(n).Text))
             Assert.Equal(tethered, Shown("tethered").Text)
             Assert.Equal(tethered = "YES", Shown("btnTetheredBad").Visible)
             Assert.Equal("iPod Touch (Firmware: 3.1.3) Connected", Status())
@@ -140,7 +140,7 @@ Public Class Form1Tests
     Public Sub Bootloader58BringsUpTheDowngradeAlert()
         Using Start()
             Plug(IPhone("88812ABCDEF", "MB046", "05.13.04", "5.8_M3S2"))
-            Assert.Equal("5.8", Shown("firmware").Text)
+            Assert.Equal("5.8", Shown("bootloader").Text)
             Assert.Single(messages)
             Assert.Contains("5.8 Bootloader", messages(0))
         End Using
@@ -154,7 +154,7 @@ Public Class Form1Tests
             Plug(IPhone("88812ABCDEF", "MB046", "04.26.08"))
             Assert.False(Shown("btnTetheredBad").Visible)
             Unplug()
-            Assert.All({"Label3", "Label6", "Label8", "unlockable", "firmware", "tethered"}, Sub(n) Assert.Equal("", Shown(n).Text))
+            Assert.All({"Label3", "Label6", "Label8", "unlockable", "bootloader", "tethered"}, Sub(n) Assert.Equal("", Shown(n).Text))
             Assert.All({"ultrasn0w", "blacksn0w", "bootneuter", "btnTetheredBad"}, Sub(n) Assert.False(Shown(n).Visible))
         End Using
     End Sub
