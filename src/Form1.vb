@@ -46,7 +46,7 @@ Public Class Form1
             Label8.Invoke(New MethodInvoker(AddressOf Model))
 
             'Update Serial Number
-            Label4.Invoke(New MethodInvoker(AddressOf SerialNumber))
+            Label6.Invoke(New MethodInvoker(AddressOf SerialNumber))
 
             bootloader.Invoke(New MethodInvoker(AddressOf BootloaderVersion))
 
