@@ -106,10 +106,10 @@ Public Class Form1
         Dim serial As String = iPhoneInterface.DeviceSerial
         ' Drops the last three characters, so a model like "MB123" gives the prefix "MB". A
         ' model shorter than three characters throws here.
-        Dim fs As String = model.Substring(0, model.Length - 3)
+        Dim prefix As String = model.Substring(0, model.Length - 3)
 
         'Check for Mastered Cards
-        If fs = "MC" Or fs = "PC" Then 'Is tethered
+        If prefix = "MC" Or prefix = "PC" Then 'Is tethered
             tethered.Text = "YES"
             tethered.ForeColor = Color.Red
             btnTetheredBad.Visible = True
@@ -130,10 +130,10 @@ Public Class Form1
         Dim servnum As Integer = serial.Substring(3, serial.Length - 9)
         ' The MB/MA prefix check comes first, so for those models the serial value never
         ' affects the result.
-        Dim fs As String = model.Substring(0, model.Length - 3)
+        Dim prefix As String = model.Substring(0, model.Length - 3)
 
         'Check for Mastered Cards
-        If fs = "MB" Or fs = "MA" Then 'Not tethered
+        If prefix = "MB" Or prefix = "MA" Then 'Not tethered
             tethered.Text = "NO"
             tethered.ForeColor = Color.Lime
 
