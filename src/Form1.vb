@@ -13,7 +13,6 @@ Public Class Form1
     Public Sub Delay(ByVal dblSecs As Double)
         Const OneSec As Double = 1 / (60 * 60 * 24)
         Dim dblWaitTil As Date
-        Now.AddSeconds(OneSec)
         dblWaitTil = Now.AddSeconds(OneSec).AddSeconds(dblSecs)
         Do Until Now > dblWaitTil
             Application.DoEvents() ' Allow Windows messages to be processed
@@ -103,7 +102,6 @@ Public Class Form1
     Public Sub IsTetherediPod()
 
         Dim model As String = iPhoneInterface.DeviceModelNumber
-        Dim serial As String = iPhoneInterface.DeviceSerial
         ' Drops the last three characters, so a model like "MB123" gives the prefix "MB". A
         ' model shorter than three characters throws here.
         Dim prefix As String = model.Substring(0, model.Length - 3)
@@ -299,8 +297,7 @@ Public Class Form1
 
 
     Private Sub Label2_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label2.Click
-        Dim FilePath As String = "http://sampleauthor.example"
-        System.Diagnostics.Process.Start(FilePath)
+        Process.Start("http://sampleauthor.example")
     End Sub
 
     Private Sub Label2_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Label2.MouseEnter
@@ -317,8 +314,7 @@ Public Class Form1
     End Sub
 
     Private Sub ultrasn0w_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ultrasn0w.Click
-        Dim FilePath As String = "http://blog.iphone-dev.org/post/128573459/ultras-now"
-        System.Diagnostics.Process.Start(FilePath)
+        Process.Start("http://blog.iphone-dev.org/post/128573459/ultras-now")
     End Sub
 
     Private Sub ultrasn0w_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ultrasn0w.MouseEnter
@@ -330,8 +326,7 @@ Public Class Form1
     End Sub
 
     Private Sub blacksn0w_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles blacksn0w.Click
-        Dim FilePath As String = "http://blacksn0w-news.example/2009/11/blacksn0w-is-live.html"
-        System.Diagnostics.Process.Start(FilePath)
+        Process.Start("http://blacksn0w-news.example/2009/11/blacksn0w-is-live.html")
     End Sub
 
     Private Sub blacksn0w_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles blacksn0w.MouseEnter
@@ -347,8 +342,7 @@ Public Class Form1
     End Sub
 
     Private Sub bootneuter_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bootneuter.Click
-        Dim FilePath As String = "http://www.iclarified.com/entry/index.php?enid=4255"
-        System.Diagnostics.Process.Start(FilePath)
+        Process.Start("http://www.iclarified.com/entry/index.php?enid=4255")
     End Sub
 
     Private Sub bootneuter_MouseEnter(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles bootneuter.MouseEnter
