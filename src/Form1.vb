@@ -124,7 +124,7 @@ Public Class Form1
         Dim serial As String = iPhoneInterface.DeviceSerial
         ' Takes serial.Length - 9 characters starting at index 3. For an 11-character serial
         ' that is the two characters at indexes 3 and 4, and they are converted to Integer.
-        ' Non-numeric text or a serial shorter than 12 characters throws.
+        ' Non-numeric text or a serial shorter than 10 characters throws.
         Dim servnum As Integer = serial.Substring(3, serial.Length - 9)
         ' The MB/MA prefix check comes first, so for those models the serial value never
         ' affects the result.
